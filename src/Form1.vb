@@ -124,6 +124,24 @@ Public Class Form1
         InitializeComponent()
         AddHandler Load, AddressOf Form1_Load
     End Sub
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        p_Random = New Random()
+        stopWatch = New Stopwatch()
+        stopWatch.Start()
+        p1Upgrade = New PictureBox()
+        P1Missile = New PictureBox()
+        P2Missile = New PictureBox()
+        miniBall1 = New PictureBox()
+        miniBall2 = New PictureBox()
+        miniBall3 = New PictureBox()
+        P1stretchWatch = New Stopwatch()
+        P2stretchWatch = New Stopwatch()
+        P1shortWatch = New Stopwatch()
+        P2shortWatch = New Stopwatch()
+        GlueWatch = New Stopwatch()
+        Timer1.Enabled = True
+    End Sub
     
     ''' <summary>
     ''' One frame, in this order: debug labels, ball bounce, split merge, motion, losses, upgrade
