@@ -479,7 +479,6 @@ Public Class Form1
                     player2U3 = 0
                     isBallsplit = False
                     isGlue = False
-                    Update1Lives()
                     p1direction = 3
                     p2direction = 3
                     BallX = 346
@@ -525,7 +524,6 @@ Public Class Form1
                     player2U3 = 0
                     isBallsplit = False
                     isGlue = False
-                    Update1Lives()
                     p1direction = 3
                     p2direction = 3
                     BallX = 346
@@ -571,7 +569,6 @@ Public Class Form1
                     player2U3 = 0
                     isBallsplit = False
                     isGlue = False
-                    Update1Lives()
                     p1direction = 3
                     p2direction = 3
                     BallX = 346
@@ -618,7 +615,6 @@ Public Class Form1
                     player2U3 = 0
                     isBallsplit = False
                     isGlue = False
-                    Update1Lives()
                     p1direction = 3
                     p2direction = 3
                     BallX = 346
@@ -663,7 +659,6 @@ Public Class Form1
                     player2U3 = 0
                     isBallsplit = False
                     isGlue = False
-                    Update1Lives()
                     p1direction = 3
                     p2direction = 3
                     BallX = 346
@@ -708,7 +703,6 @@ Public Class Form1
                     player2U3 = 0
                     isBallsplit = False
                     isGlue = False
-                    Update1Lives()
                     p1direction = 3
                     p2direction = 3
                     BallX = 346
