@@ -1961,6 +1961,7 @@ Public Class Form1
                                     P1pbsArechanged = True
                                 End If
                             End If
+                            P1pbsArechanged = False
                             isBallsplit = True
                             isP1KeyDown = False
                         End If

@@ -126,6 +126,27 @@ Public Class UpgradeTests
     End Sub
 
     <Fact>
+    Public Sub AfterThreeBallsTheNextUpgradeStillUsesUpItsSlot()
+        Using g As New Game()
+            g.Form.SpeedX = 0
+            g.Form.SpeedY = 0
+            ' Until a missile has left the court, the two unfired missiles overlap, and each tick's
+            ' cancel clears the flag anyway.
+            g.Form.PlayerBlock1.Left = 600
+            g("player2U1") = 1
+            g.Tick()
+            g.Press(Keys.W)
+            g.Tick(120)
+            g("player1U2") = 3
+            UseP1Upgrade(g, 2)
+            g.Tick()
+            g.Press(Keys.Up)
+            Assert.Equal(183, g.Form.PlayerBlock1.Width)
+            Assert.Equal(0, g("player1U1"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AHeldUpUsesOneUpgradeAndTheNextWaitsForANewPress()
         Using g As New Game()
             g("player1U2") = 4
