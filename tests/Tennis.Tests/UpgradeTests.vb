@@ -1,14 +1,14 @@
 Public Class UpgradeTests
 
     ''' <summary>
-    ''' Puts a code in player 1's slot 1 and runs a tick, which draws the slot picture that
-    ''' ActivateP1Upgrade reads, then presses Up.
+    ''' Puts a code in slot 1 of the player whose key is given (Up for player 1, W for player 2)
+    ''' and runs a tick, which draws the slot picture that activation reads, then presses the key.
     ''' </summary>
-    Private Shared Sub UseP1Upgrade(g As Game, code As Integer)
-        g("player1U1") = code
+    Private Shared Sub UseUpgrade(g As Game, code As Integer, Optional key As Keys = Keys.Up)
+        g(If(key = Keys.Up, "player1U1", "player2U1")) = code
         g.Tick()
-        g.Press(Keys.Up)
-        g.Release(Keys.Up)
+        g.Press(key)
+        g.Release(key)
     End Sub
 
     <Fact>
@@ -61,7 +61,7 @@ Public Class UpgradeTests
             g.Form.SpeedX = 0
             g.Form.SpeedY = 0
             g("player1U2") = 3
-            UseP1Upgrade(g, 1)
+            UseUpgrade(g, 1)
             Dim missile As PictureBox = g("P1Missile")
             Assert.True(g.Form.Controls.Contains(missile))
             Assert.Equal(717 - 71, missile.Top)
@@ -83,16 +83,12 @@ Public Class UpgradeTests
             Dim p1Missile As PictureBox = g("P1Missile")
             Dim p2Missile As PictureBox = g("P2Missile")
             g.Form.PlayerBlock1.Left = 600
-            g("player2U1") = 1
-            g.Tick()
-            g.Press(Keys.W)
-            g.Release(Keys.W)
+            UseUpgrade(g, 1, Keys.W)
             g.Tick(120)
             Assert.False(g.Form.Controls.Contains(p2Missile))
             g.Form.PlayerBlock1.Left = 296
-            g("player2U1") = 1
-            UseP1Upgrade(g, 1)
-            g.Press(Keys.W)
+            UseUpgrade(g, 1, Keys.W)
+            UseUpgrade(g, 1)
             g.Tick(45)
             Assert.False(g.Form.Controls.Contains(p1Missile))
             Assert.False(g.Form.Controls.Contains(p2Missile))
@@ -105,7 +101,7 @@ Public Class UpgradeTests
     <Fact>
     Public Sub ThreeBallsCostALifeEachAndTheLastBecomesTheBall()
         Using g As New Game()
-            UseP1Upgrade(g, 2)
+            UseUpgrade(g, 2)
             Dim miniBall1 As PictureBox = g("miniBall1")
             Dim miniBall2 As PictureBox = g("miniBall2")
             Dim miniBall3 As PictureBox = g("miniBall3")
@@ -133,12 +129,10 @@ Public Class UpgradeTests
             ' Until a missile has left the court, the two unfired missiles overlap, and each tick's
             ' cancel clears the flag anyway.
             g.Form.PlayerBlock1.Left = 600
-            g("player2U1") = 1
-            g.Tick()
-            g.Press(Keys.W)
+            UseUpgrade(g, 1, Keys.W)
             g.Tick(120)
             g("player1U2") = 3
-            UseP1Upgrade(g, 2)
+            UseUpgrade(g, 2)
             g.Tick()
             g.Press(Keys.Up)
             Assert.Equal(183, g.Form.PlayerBlock1.Width)
@@ -150,7 +144,7 @@ Public Class UpgradeTests
     Public Sub AHeldUpUsesOneUpgradeAndTheNextWaitsForANewPress()
         Using g As New Game()
             g("player1U2") = 4
-            UseP1Upgrade(g, 3)
+            UseUpgrade(g, 3)
             Assert.Equal(183, g.Form.PlayerBlock1.Width)
             Assert.Equal(125, g.Form.PlayerBlock2.Width)
             g.Tick()
@@ -164,7 +158,7 @@ Public Class UpgradeTests
     <Fact>
     Public Sub StretchWidensTheOwnPaddleFor20Seconds()
         Using g As New Game()
-            UseP1Upgrade(g, 3)
+            UseUpgrade(g, 3)
             Assert.Equal(New Rectangle(296 - 29, 717, 183, 14), g.Form.PlayerBlock1.Bounds)
             Threading.Thread.Sleep(20100)
             g.Tick()
@@ -175,7 +169,7 @@ Public Class UpgradeTests
     <Fact>
     Public Sub ShortenNarrowsTheOpponentsPaddleFor20Seconds()
         Using g As New Game()
-            UseP1Upgrade(g, 4)
+            UseUpgrade(g, 4)
             Assert.Equal(New Rectangle(296 + 31, 63, 63, 14), g.Form.PlayerBlock2.Bounds)
             Threading.Thread.Sleep(20100)
             g.Tick()
@@ -188,7 +182,7 @@ Public Class UpgradeTests
         Using g As New Game()
             g.Form.SpeedX = 0
             g.Form.SpeedY = 0
-            UseP1Upgrade(g, 5)
+            UseUpgrade(g, 5)
             Assert.Equal(Color.Gold, g.Form.Ball.BackColor)
             g.Form.SpeedY = 6
             g.Form.BallY = 684
