@@ -1111,16 +1111,18 @@ Public Class Form1
 
 
         ' Missiles that meet cancel each other. Both in-flight flags are cleared, so each player
-        ' can fire again.
+        ' can fire again, and both are parked at (-400, -400), as after a hit.
         If P1Missile.Bounds().IntersectsWith(P2Missile.Bounds()) Then
             P1pbsArechanged = False
             isP1Missilein = False
             P1Missile.Visible = False
             Me.Controls.Remove(P1Missile)
+            P1Missile.Location = New Point(-400, -400)
             P2pbsArechanged = False
             isP2Missilein = False
             P2Missile.Visible = False
             Me.Controls.Remove(P2Missile)
+            P2Missile.Location = New Point(-400, -400)
         End If
 
 

@@ -76,7 +76,7 @@ Public Class UpgradeTests
     End Sub
 
     <Fact>
-    Public Sub AMissileThatMissesLeavesTheCourtAndMissilesThatMeetCancel()
+    Public Sub AMissileThatMissesLeavesTheCourtAndMissilesThatMeetCancelAndLeaveTheWayClear()
         Using g As New Game()
             g.Form.SpeedX = 0
             g.Form.SpeedY = 0
@@ -95,6 +95,10 @@ Public Class UpgradeTests
             Assert.Empty(g.Captions)
             Assert.Equal(4, g.Form.PlayerOneLives)
             Assert.Equal(4, g.Form.PlayerTwoLives)
+            UseUpgrade(g, 1)
+            g.Tick(95)
+            Assert.Equal({"You've been hit"}, g.Captions)
+            Assert.Equal(3, g.Form.PlayerTwoLives)
         End Using
     End Sub
 
