@@ -1144,15 +1144,15 @@ Public Class Form1
                     End If
                     If isP1Mb1Glued = True Then
                         PlayerBlock1.Left = 0
-                        miniBall1.Left = PlayerBlock1.Left + howFar1
+                        miniBall1.Left = PlayerBlock1.Left + howFar1 + 10
                     End If
                     If isP1Mb2Glued = True Then
                         PlayerBlock1.Left = 0
-                        miniBall2.Left = PlayerBlock1.Left + howFar2
+                        miniBall2.Left = PlayerBlock1.Left + howFar2 + 10
                     End If
                     If isP1Mb3Glued = True Then
                         PlayerBlock1.Left = 0
-                        miniBall3.Left = PlayerBlock1.Left + howFar3
+                        miniBall3.Left = PlayerBlock1.Left + howFar3 + 10
                     End If
                 End If
                 If isP1Glued = True Then        'according to which playerblock is glued, update the ball movement
@@ -1273,15 +1273,15 @@ Public Class Form1
                     End If
                     If isP2Mb1Glued = True Then
                         PlayerBlock2.Left = 0
-                        miniBall1.Left = PlayerBlock2.Left + howFar1
+                        miniBall1.Left = PlayerBlock2.Left + howFar1 + 10
                     End If
                     If isP2Mb2Glued = True Then
                         PlayerBlock2.Left = 0
-                        miniBall2.Left = PlayerBlock2.Left + howFar2
+                        miniBall2.Left = PlayerBlock2.Left + howFar2 + 10
                     End If
                     If isP2Mb3Glued = True Then
                         PlayerBlock2.Left = 0
-                        miniBall3.Left = PlayerBlock2.Left + howFar3
+                        miniBall3.Left = PlayerBlock2.Left + howFar3 + 10
                     End If
                 End If
                 If isP2Glued = True Then
@@ -1307,15 +1307,15 @@ Public Class Form1
                     End If
                     If isP2Mb1Glued = True Then
                         PlayerBlock2.Left = surface.Left - PlayerBlock2.Width
-                        miniBall1.Left = PlayerBlock2.Left + howFar1
+                        miniBall1.Left = PlayerBlock2.Left + howFar1 - 10
                     End If
                     If isP2Mb2Glued = True Then
                         PlayerBlock2.Left = surface.Left - PlayerBlock2.Width
-                        miniBall2.Left = PlayerBlock2.Left + howFar2
+                        miniBall2.Left = PlayerBlock2.Left + howFar2 - 10
                     End If
                     If isP2Mb3Glued = True Then
                         PlayerBlock2.Left = surface.Left - PlayerBlock2.Width
-                        miniBall3.Left = PlayerBlock2.Left + howFar3
+                        miniBall3.Left = PlayerBlock2.Left + howFar3 - 10
                     End If
                 End If
                 If isP2Glued = True Then
