@@ -1345,17 +1345,17 @@ Public Class Form1
                             PlayerBlock2.Left = surface.Left - PlayerBlock2.Width
                             Ball.Left = PlayerBlock2.Left + howFar
                         End If
-                        If isP1Mb1Glued = True Then
+                        If isP2Mb1Glued = True Then
                             PlayerBlock2.Left = surface.Left - PlayerBlock2.Width
-                            miniBall1.Left = PlayerBlock1.Left + howFar1
+                            miniBall1.Left = PlayerBlock2.Left + howFar1
                         End If
-                        If isP1Mb2Glued = True Then
+                        If isP2Mb2Glued = True Then
                             PlayerBlock2.Left = surface.Left - PlayerBlock2.Width
-                            miniBall2.Left = PlayerBlock1.Left + howFar2
+                            miniBall2.Left = PlayerBlock2.Left + howFar2
                         End If
-                        If isP1Mb3Glued = True Then
+                        If isP2Mb3Glued = True Then
                             PlayerBlock2.Left = surface.Left - PlayerBlock2.Width
-                            miniBall3.Left = PlayerBlock1.Left + howFar3
+                            miniBall3.Left = PlayerBlock2.Left + howFar3
                         End If
                     End If
                 End If
