@@ -1213,7 +1213,7 @@ Public Class Form1
                         PlayerBlock1.Left = 0
                     ElseIf isP1Glued = True Then
                         PlayerBlock1.Left = 0
-                        Ball.Left = PlayerBlock1.Left + howFar + 10
+                        Ball.Left = PlayerBlock1.Left + howFar
                     End If
                     If isP1Mb1Glued = True Then
                         PlayerBlock1.Left = 0
@@ -1366,19 +1366,19 @@ Public Class Form1
                             PlayerBlock2.Left = 556
                         ElseIf isP2Glued = True Then
                             PlayerBlock2.Left = 556
-                            Ball.Left = PlayerBlock2.Left + howFar - 10
+                            Ball.Left = PlayerBlock2.Left + howFar
                         End If
                         If isP2Mb1Glued = True Then
                             PlayerBlock2.Left = 556
-                            miniBall1.Left = PlayerBlock2.Left + howFar1 - 10
+                            miniBall1.Left = PlayerBlock2.Left + howFar1
                         End If
                         If isP2Mb2Glued = True Then
                             PlayerBlock2.Left = 556
-                            miniBall2.Left = PlayerBlock2.Left + howFar2 - 10
+                            miniBall2.Left = PlayerBlock2.Left + howFar2
                         End If
                         If isP2Mb3Glued = True Then
                             PlayerBlock2.Left = 556
-                            miniBall3.Left = PlayerBlock2.Left + howFar3 - 10
+                            miniBall3.Left = PlayerBlock2.Left + howFar3
                         End If
                     End If
                 End If
@@ -1390,19 +1390,19 @@ Public Class Form1
                             PlayerBlock2.Left = 675
                         ElseIf isP2Glued = True Then
                             PlayerBlock2.Left = 675
-                            Ball.Left = PlayerBlock2.Left + howFar - 10
+                            Ball.Left = PlayerBlock2.Left + howFar
                         End If
                         If isP2Mb1Glued = True Then
                             PlayerBlock2.Left = 675
-                            miniBall1.Left = PlayerBlock2.Left + howFar1 - 10
+                            miniBall1.Left = PlayerBlock2.Left + howFar1
                         End If
                         If isP2Mb2Glued = True Then
                             PlayerBlock2.Left = 675
-                            miniBall2.Left = PlayerBlock2.Left + howFar2 - 10
+                            miniBall2.Left = PlayerBlock2.Left + howFar2
                         End If
                         If isP2Mb3Glued = True Then
                             PlayerBlock2.Left = 675
-                            miniBall3.Left = PlayerBlock2.Left + howFar3 - 10
+                            miniBall3.Left = PlayerBlock2.Left + howFar3
                         End If
                     End If
                 End If
