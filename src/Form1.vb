@@ -1751,16 +1751,16 @@ Public Class Form1
         End Select
     End Sub
     ''' <summary>
-    ''' Player 1 is tested with CheckCollisionn and player 2 with CheckCollision. Both only reverse
-    ''' SpeedY.
+    ''' Player 1 is tested with CheckP1Collision and player 2 with CheckP2Collision. Both only
+    ''' reverse SpeedY.
     ''' </summary>
     Public Sub CheckCollisions()
-        CheckCollisionn(PlayerBlock1, False)
-        CheckCollision(PlayerBlock2, False)
+        CheckP1Collision(PlayerBlock1, False)
+        CheckP2Collision(PlayerBlock2, False)
     End Sub
 
     'Checks for collision between ball and player 2
-    Public Sub CheckCollision(ByRef src As PictureBox, Hide As Boolean)
+    Public Sub CheckP2Collision(ByRef src As PictureBox, Hide As Boolean)
         If src.Visible = True Then
             ' For player 2, the ball's top must lie inside the paddle: Y from 64 to 76 for the
             ' paddle at y 63, 14 high.
@@ -1771,7 +1771,7 @@ Public Class Form1
     End Sub
 
     'Checks for collisions between the ball and player 1
-    Public Sub CheckCollisionn(ByRef src As PictureBox, Hide As Boolean)
+    Public Sub CheckP1Collision(ByRef src As PictureBox, Hide As Boolean)
         If src.Visible = True Then
             ' For player 1, contact starts when the ball's bottom reaches the paddle. For the
             ' paddle at (296, 717), 125 wide, and a 30 px ball, this means BallX from 268 to 420
