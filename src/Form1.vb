@@ -5,7 +5,7 @@
 Public Class Form1
 
     Private p_Random As Random
-    Dim p1Upgrade As PictureBox
+    Dim upgradeBox As PictureBox
     Private whichSide As Integer
     Private whichUpgrade As Integer
     Private theUpgrade As Integer
@@ -117,7 +117,7 @@ Public Class Form1
     Dim theGlue As PictureBox
 
     ''' <summary>
-    ''' Timer1_Tick uses the stopwatches, p1Upgrade, the missiles and the mini-balls on every tick,
+    ''' Timer1_Tick uses the stopwatches, upgradeBox, the missiles and the mini-balls on every tick,
     ''' so all of them must be created before Timer1 is enabled.
     ''' </summary>
     Public Sub New()
@@ -129,7 +129,7 @@ Public Class Form1
         p_Random = New Random()
         stopWatch = New Stopwatch()
         stopWatch.Start()
-        p1Upgrade = New PictureBox()
+        upgradeBox = New PictureBox()
         P1Missile = New PictureBox()
         P2Missile = New PictureBox()
         miniBall1 = New PictureBox()
@@ -856,23 +856,23 @@ Public Class Form1
             ' Side 1 boxes move +2 per tick, down toward PlayerBlock1. Side 2 boxes move -2, up
             ' toward PlayerBlock2.
             If whichSide = 1 Then
-                p1Upgrade.Top += Upgd1Speed
-                p1Upgrade.Left = p1Upgrade.Left
+                upgradeBox.Top += Upgd1Speed
+                upgradeBox.Left = upgradeBox.Left
             End If
             If whichSide = 2 Then
-                p1Upgrade.Top += Upgd2Speed
-                p1Upgrade.Left = p1Upgrade.Left
+                upgradeBox.Top += Upgd2Speed
+                upgradeBox.Left = upgradeBox.Left
             End If
 
             'If upgrade object touch playerblock, update the player's Upgrades.
-            If p1Upgrade.Bounds().IntersectsWith(PlayerBlock1.Bounds()) Then
+            If upgradeBox.Bounds().IntersectsWith(PlayerBlock1.Bounds()) Then
                 locationSet = 1
                 whichUpgrade = 0
                 whichSide = 0
                 ' P1beforeUpgrade remembers this catch so CreateUpgrade will not offer it next.
                 P1beforeUpgrade = theUpgrade
-                Me.Controls.Remove(p1Upgrade)
-                p1Upgrade.Visible = False
+                Me.Controls.Remove(upgradeBox)
+                upgradeBox.Visible = False
                 ' These tests read the slot images, which are redrawn from the slot codes at the
                 ' end of each tick. A new catch goes into slot 1 and pushes the older ones down.
                 ' With all three slots full, the catch is lost.
@@ -888,20 +888,20 @@ Public Class Form1
                 ElseIf Not IsNothing(p1Upgrade1.Image) And Not IsNothing(p1Upgrade2.Image) And Not IsNothing(p1Upgrade3.Image) Then
                 End If
             End If
-            If p1Upgrade.Location.Y > 780 Then
+            If upgradeBox.Location.Y > 780 Then
                 locationSet = 1
                 whichUpgrade = 0
                 whichSide = 0
-                Me.Controls.Remove(p1Upgrade)
-                p1Upgrade.Visible = False
+                Me.Controls.Remove(upgradeBox)
+                upgradeBox.Visible = False
             End If
-            If p1Upgrade.Bounds().IntersectsWith(PlayerBlock2.Bounds()) Then
+            If upgradeBox.Bounds().IntersectsWith(PlayerBlock2.Bounds()) Then
                 locationSet = 1
                 whichUpgrade = 0
                 whichSide = 0
                 P2beforeUpgrade = theUpgrade
-                Me.Controls.Remove(p1Upgrade)
-                p1Upgrade.Visible = False
+                Me.Controls.Remove(upgradeBox)
+                upgradeBox.Visible = False
                 If IsNothing(p2Upgrade1.Image) Then
                     player2U1 = theUpgrade
                 ElseIf Not IsNothing(p2Upgrade1.Image) And IsNothing(p2Upgrade2.Image) Then
@@ -915,12 +915,12 @@ Public Class Form1
                 End If
             End If
         End If
-        If p1Upgrade.Location.Y < 0 Then
+        If upgradeBox.Location.Y < 0 Then
             locationSet = 1
             whichUpgrade = 0
             whichSide = 0
-            Me.Controls.Remove(p1Upgrade)
-            p1Upgrade.Visible = False
+            Me.Controls.Remove(upgradeBox)
+            upgradeBox.Visible = False
         End If
 
         'Makes player 1 missile object move
@@ -1823,14 +1823,14 @@ Public Class Form1
         ' A box is placed only when none is on the court. Setting locationSet to 2 makes
         ' Timer1_Tick move it.
         If locationSet = 1 Then
-            p1Upgrade.Visible = True
-            p1Upgrade.BorderStyle = BorderStyle.FixedSingle
-            p1Upgrade.BackColor = Color.LimeGreen
-            p1Upgrade.Size = New Size(PictureBox2.Size)
+            upgradeBox.Visible = True
+            upgradeBox.BorderStyle = BorderStyle.FixedSingle
+            upgradeBox.BackColor = Color.LimeGreen
+            upgradeBox.Size = New Size(PictureBox2.Size)
             ' Random(45, 611) gives Left from 45 to 610. With PictureBox2's 52 px width, the box
             ' stays left of the surface panel at 737. It starts at y 390, mid-court.
-            p1Upgrade.Location = New Point(Random(45, 611), 390)
-            Me.Controls.Add(p1Upgrade)
+            upgradeBox.Location = New Point(Random(45, 611), 390)
+            Me.Controls.Add(upgradeBox)
             locationSet = 2
         End If
         ' theUpgrade takes whichUpgrade's value, from 0 to 5.

@@ -20,7 +20,7 @@ Public Class UpgradeTests
                 g("whichSide") = 1
                 g("whichUpgrade") = code
                 g.Form.CreateUpgrade()
-                Dim box As PictureBox = g("p1Upgrade")
+                Dim box As PictureBox = g("upgradeBox")
                 Assert.Equal(390, box.Top)
                 g.Tick()
                 Assert.Equal(392, box.Top)
@@ -34,7 +34,7 @@ Public Class UpgradeTests
             Assert.NotNull(g.Form.p1Upgrade3.Image)
             g("whichSide") = 2
             g.Form.CreateUpgrade()
-            Dim untouched As PictureBox = g("p1Upgrade")
+            Dim untouched As PictureBox = g("upgradeBox")
             g.Tick()
             Assert.Equal(388, untouched.Top)
             untouched.Top = 1
