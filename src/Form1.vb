@@ -2389,14 +2389,13 @@ Public Class Form1
     End Property
 
     ''' <summary>
-    ''' Returns Object, and callers rely on implicit conversion to Integer. p_Random must be set
-    ''' before the first call.
+    ''' p_Random must be set before the first call.
     ''' </summary>
-    Function Random(max As Integer) As Object
+    Function Random(max As Integer) As Integer
         Return Random(0, max)
     End Function
 
-    Function Random(min As Integer, max As Integer) As Object
+    Function Random(min As Integer, max As Integer) As Integer
         ' Next excludes its upper bound, so Random(1, 3) is 1 or 2.
         Return p_Random.Next(min, max)
     End Function
