@@ -1209,7 +1209,7 @@ Public Class Form1
                 ' -29, though, so a still paddle near a wall can end up past it. These clamps pull
                 ' it back.
                 If PlayerBlock1.Location.X < 0 Then
-                    If Me.isP1Glued = False Then
+                    If isP1Glued = False Then
                         PlayerBlock1.Left = 0
                     ElseIf isP1Glued = True Then
                         PlayerBlock1.Left = 0
@@ -1826,7 +1826,7 @@ Public Class Form1
             upgradeBox.Visible = True
             upgradeBox.BorderStyle = BorderStyle.FixedSingle
             upgradeBox.BackColor = Color.LimeGreen
-            upgradeBox.Size = New Size(PictureBox2.Size)
+            upgradeBox.Size = PictureBox2.Size
             ' Random(45, 611) gives Left from 45 to 610. With PictureBox2's 52 px width, the box
             ' stays left of the surface panel at 737. It starts at y 390, mid-court.
             upgradeBox.Location = New Point(Random(45, 611), 390)
@@ -1862,7 +1862,7 @@ Public Class Form1
                 If player1U1 = 1 Then
                     If isP1Missilein = False Then
                         P1Missile.Visible = True
-                        P1Missile.Size = New Size(PictureBox1.Size)
+                        P1Missile.Size = PictureBox1.Size
                         ' The missile is 40 x 64, so Top = 717 - 71 = 646 puts its bottom edge at
                         ' 710, 7 px above the paddle.
                         P1Missile.Top = PlayerBlock1.Top - 71
@@ -1925,9 +1925,9 @@ Public Class Form1
                             miniBall1.BackColor = Ball.BackColor
                             miniBall2.BackColor = Ball.BackColor
                             miniBall3.BackColor = Ball.BackColor
-                            miniBall1.Size = New Size(PictureBox8.Size)
-                            miniBall2.Size = New Size(PictureBox8.Size)
-                            miniBall3.Size = New Size(PictureBox8.Size)
+                            miniBall1.Size = PictureBox8.Size
+                            miniBall2.Size = PictureBox8.Size
+                            miniBall3.Size = PictureBox8.Size
                             ' Mini-balls start at three corners of the ball: 1 at top-left, 2 at
                             ' top-right, 3 at bottom-left. With a 30 px ball and 15 px mini-balls,
                             ' miniBall2.Left = Ball.Left + 15.
@@ -2105,7 +2105,7 @@ Public Class Form1
                 If player2U1 = 1 Then
                     If isP2Missilein = False Then
                         P2Missile.Visible = True
-                        P2Missile.Size = New Size(PictureBox1.Size)
+                        P2Missile.Size = PictureBox1.Size
                         ' 63 + 21 = 84, which is 7 px below the paddle's bottom at 77, mirroring
                         ' player 1's gap.
                         P2Missile.Top = PlayerBlock2.Top + 21
@@ -2156,9 +2156,9 @@ Public Class Form1
                             miniBall1.BackColor = Ball.BackColor
                             miniBall2.BackColor = Ball.BackColor
                             miniBall3.BackColor = Ball.BackColor
-                            miniBall1.Size = New Size(PictureBox8.Size)
-                            miniBall2.Size = New Size(PictureBox8.Size)
-                            miniBall3.Size = New Size(PictureBox8.Size)
+                            miniBall1.Size = PictureBox8.Size
+                            miniBall2.Size = PictureBox8.Size
+                            miniBall3.Size = PictureBox8.Size
                             miniBall1.Location = Ball.Location
                             miniBall2.Top = Ball.Top
                             miniBall2.Left = Ball.Left + Ball.Width - miniBall2.Width
