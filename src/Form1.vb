@@ -1422,19 +1422,16 @@ Public Class Form1
 
 
         'Timer
-        Dim someNumbers(1000) As Integer
         Dim iCounter As Integer
         Dim iSeconds As Integer = 15
-        ' The array is rebuilt on every tick. The loop starts at 1, so index 0 is never tested,
-        ' and second 0 of each minute never spawns an upgrade.
+        ' The loop starts at 1, so 0 is never tested, and second 0 of each minute never spawns an
+        ' upgrade.
         For iCounter = 1 To 1000
-            someNumbers(iCounter) = iSeconds * iCounter
             ' stopWatch.Elapsed.Seconds is only the seconds part of the elapsed time, from 0 to
-            ' 59. Of the multiples 15, 30, 45 and so on up to 15000 in someNumbers, only 15, 30
-            ' and 45 can ever match. Every tick that falls inside such a second calls
-            ' CreateUpgrade again. Only the first of those calls places a box, because it sets
-            ' locationSet to 2.
-            If stopWatch.Elapsed.Seconds = someNumbers(iCounter) Then
+            ' 59. Of the multiples 15, 30, 45 and so on up to 15000, only 15, 30 and 45 can ever
+            ' match. Every tick that falls inside such a second calls CreateUpgrade again. Only
+            ' the first of those calls places a box, because it sets locationSet to 2.
+            If stopWatch.Elapsed.Seconds = iSeconds * iCounter Then
 
                 'Creates the upgrade every value of iseconds
                 CreateUpgrade()
